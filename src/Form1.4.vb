@@ -874,7 +874,7 @@ Partial Public Class Form1
                                & "Importing configuration to NortaVio server" & vbNewLine _
                                & "-------------------------------" & vbNewLine
                 Dim settinglist As List(Of String) = CreateSettingList(settings, ChannelData)
-                Dim Import As Boolean = ImportConfigurationToNortaVio(settinglist)
+                Dim Import As Boolean = ImportConfigurationToMiSmart(settinglist)
                 ' A failed server import does not stop the run. The setting file and log are still
                 ' written so the configuration can be sent by hand.
                 If Import = True Then
