@@ -1,5 +1,7 @@
 Imports System.Reflection
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Answers the program's modal windows (message boxes, file and folder dialogs) from a Forms
 ''' timer, in the order they open, and records what each one said. An answer is the text of the
