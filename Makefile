@@ -1,16 +1,28 @@
 # make test: builds the program, its tests and the stand-ins, then runs the tests under Xvfb.
-# make run: builds, then starts the program (under Xvfb when there is no display).
+# make run: builds, starts the logger stand-in on $(PORT), then the program (under Xvfb when
+# there is no display).
 
+SHELL = /bin/bash
+PORT = /dev/ttyUSB0
 XVFB = $(if $(DISPLAY),,xvfb-run -a)
-ENV = MONO_IOMAP=all
+LIBS = stubs/kernel32/libkernel32.so stubs/logger/libptyserial.so
+ENV = MONO_IOMAP=all LD_LIBRARY_PATH=$(CURDIR)/stubs/kernel32 LD_PRELOAD=$(CURDIR)/stubs/logger/libptyserial.so
 
 test: build
 	$(ENV) $(XVFB) dotnet test tests --no-build
 
 run: build
+	rm -f $(PORT); mono stubs/logger/bin/Debug/net48/LoggerStandIn.exe $(PORT) & trap "kill $$!" EXIT; \
+	until [ -e $(PORT) ]; do sleep 0.2; done; \
 	$(ENV) $(XVFB) mono src/bin/Debug/net48/X4Installer.exe
 
-build:
+build: $(LIBS)
 	dotnet build tests
+	dotnet build stubs/logger
+
+stubs/kernel32/libkernel32.so: stubs/kernel32/kernel32.c
+stubs/logger/libptyserial.so: stubs/logger/ptyserial.c
+%.so:
+	gcc -shared -fPIC -o $@ $^ -ldl
 
 .PHONY: test run build

@@ -286,6 +286,14 @@ Partial Public Class Form1
         Buffer &= SerialPort1.ReadExisting()
     End Sub
 
+    ' Mono never raises DataReceived, so there this timer hands received bytes to the handler
+    ' above; the Flag routines' waits run it through Application.DoEvents.
+    Private WithEvents MonoSerialPoll As New Timer With {.Interval = 10, .Enabled = Type.GetType("Mono.Runtime") IsNot Nothing}
+
+    Private Sub MonoSerialPoll_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles MonoSerialPoll.Tick
+        If SerialPort1.IsOpen AndAlso SerialPort1.BytesToRead > 0 Then SerialPort1_DataReceived(SerialPort1, Nothing)
+    End Sub
+
     Private Sub txtDump_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDump.TextChanged
         ' Moving the caret to the end keeps the newest session text in view. Refresh repaints at
         ' once instead of waiting for the next paint message.
