@@ -8,6 +8,7 @@ Friend Class StandIn
     Implements IDisposable
 
     Public Const LOGGER As String = "stubs/logger/bin/Debug/net48/LoggerStandIn.exe"
+    Public Const SERVICE As String = "stubs/smsservice/bin/Debug/net48/SmsServiceStandIn.exe"
     Public Const PORT As String = "/dev/ttyUSB1"
 
     Public Shared ReadOnly Root As String = FindRoot(AppDomain.CurrentDomain.BaseDirectory)
