@@ -77,9 +77,10 @@ Public Class ConfigureTests
 
     <Fact>
     Public Sub LoggerThatStopsAnsweringEndsInAnErrorAndABreak()
-        Using logger As New StandIn(StandIn.LOGGER, StandIn.PORT), form = OpenForChannels1And3(), answers As New Answers("Yes", "OK"), watcher As New Timer With {.Interval = 20}
+        Using logger As New StandIn(StandIn.LOGGER, StandIn.PORT), form = OpenForChannels1And3(), answers As New Answers("Yes", "OK"), watcher As New Timer With {.Interval = 1}
+            ' Whether the memory size read is answered or not, the next read is not.
             AddHandler watcher.Tick, Sub()
-                                         If form.txtDump.Text.EndsWith("Memory size: ") Then
+                                         If form.txtDump.Text.Contains("Memory size: ") Then
                                              watcher.Stop()
                                              logger.Signal("STOP")
                                          End If

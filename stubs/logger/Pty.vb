@@ -1,9 +1,9 @@
 Imports System.Runtime.InteropServices
 
 ''' <summary>
-''' A pseudo terminal owned through libc: the stand-in reads and writes its master side and keeps a
-''' descriptor of its slave side open, so that the line stays up while the program closes and
-''' reopens its port. The slave side is raw (no echo, no line editing).
+''' Part of the logger stand-in: a pseudo terminal owned through libc. The stand-in reads and
+''' writes its master side and keeps a descriptor of its slave side open, so that the line stays up
+''' while the program closes and reopens its port. The slave side is raw (no echo, no line editing).
 ''' </summary>
 Public Class Pty
     Private Declare Function posix_openpt Lib "libc" (ByVal flags As Integer) As Integer
