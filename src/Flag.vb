@@ -167,7 +167,7 @@ Module Flag
             End If
             myTimer.Enabled = True
         Loop Until (Len(Buffer) >= 1 And TestETX(Buffer))
-    diagOut = diagOut & glTxPfx & Buffer & vbCrLf
+    diagOut = diagOut & glRxPfx & Buffer & vbCrLf
     Call ReplaceZerosWithSpace(diagOut)
 
         ' The signon was successful, so return the device ID in the signon message
@@ -177,6 +177,8 @@ errHandler:
         If Not Err.Number = 0 Then
 
         End If
+
+        If (myComPort.IsOpen) Then myComPort.Close()
 
         Exit Function
 
@@ -564,8 +566,7 @@ errHandler:
 
             Dim PID As Integer
             ' The S dump ends on a trailing NUL, and other macros on a trailing ACK or ETX plus
-            ' BCC. An ETX anywhere in Buffer also ends the wait, because a non-zero FindETX result
-            ' counts as True.
+            ' BCC. An ETX anywhere in Buffer also ends the wait once a character follows it.
             Do
                 Application.DoEvents()
                 If TimerExpired Then
@@ -578,7 +579,7 @@ errHandler:
             Loop Until ((Len(Buffer) >= 1 _
                     And ((myMacro = "S" And Microsoft.VisualBasic.Right(Buffer, 1) = vbNullChar) _
                     Or (myMacro <> "S" And (Microsoft.VisualBasic.Right(Buffer, 1) = Flag.ACK Or TestETX(Buffer))))) Or _
-                    FindETX(Buffer))
+                    (FindETX(Buffer) > 0 And FindETX(Buffer) < Len(Buffer)))
 
             diagOut = diagOut & glRxPfx & Buffer & vbCrLf
             Call ReplaceZerosWithSpace(diagOut)

@@ -13,7 +13,7 @@ Partial Public Class Form1
         ' Text shorter than 2 or longer than 4 characters returns 0.
         If duzina <= 4 And duzina >= 2 Then
             For i = 0 To duzina - 1
-                a = Mid(t, duzina - i, 1)
+                a = UCase(Mid(t, duzina - i, 1))
 
                 Select Case a
                     Case "F"
@@ -73,7 +73,7 @@ Partial Public Class Form1
         duzina = Microsoft.VisualBasic.Len(t)
         If duzina <= 4 And duzina >= 2 Then
             For i = 0 To duzina - 1
-                a = Mid(t, duzina - i, 1)
+                a = UCase(Mid(t, duzina - i, 1))
 
                 Select Case a
                     Case "F"
@@ -135,7 +135,7 @@ Partial Public Class Form1
     End Function
 
     Public Function Extract_Data(ByVal myData As String) As String
-        If Microsoft.VisualBasic.Len(myData) > 0 Then
+        If Microsoft.VisualBasic.Len(myData) > 1 Then
             ' Drops the first and last character of the reply, so "X1234Y" gives "1234".
             Extract_Data = Mid(myData, 2, Microsoft.VisualBasic.Len(myData) - 2)
         Else
@@ -274,7 +274,7 @@ Partial Public Class Form1
 
     End Function
 
-    Public Function Dec2Hex_X4_Register(ByVal DecValue As Long, ByVal Kanal As String) As String
+    Public Function Dec2Hex_X4_Register(ByVal DecValue As Long, ByRef Kanal As String) As String
         Dim HexValue As String
 
         Kanal = Format((DecValue \ 100000) - 1, "00")

@@ -425,11 +425,9 @@ Partial Public Class Form1
                         If Unit.SelectedIndex < 2 Then
                             'Unit dm3 or liters
                             Dim factor As Integer = 2 - Unit.SelectedIndex
-                            ' Division by 10^factor produces a Double, which is converted to
-                            ' UInt32 on assignment. Digits below one m3 are dropped. For example,
-                            ' with liters "123456" and factor 2, the result is 1234.56, stored as
-                            ' a whole number.
-                            counter = Convert.ToUInt32(IndexHi.Text, 10) / Math.Pow(10, factor)
+                            ' Integer division by 10^factor drops the digits below one m3. For
+                            ' example, with liters "123456" and factor 2, the result is 1234.
+                            counter = Convert.ToUInt32(IndexHi.Text, 10) \ Math.Pow(10, factor)
                             ' A negative scalar marks a divisor. Liters give -100 and the next
                             ' unit gives -10. This value is written to register 0C03 later.
                             scalar = -Math.Pow(10, factor)

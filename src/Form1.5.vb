@@ -39,7 +39,7 @@ Partial Public Class Form1
 
             ' A saved job holds one record, so this loop normally runs once; if more records
             ' follow, the last one wins. A file that ends partway through a record makes Input
-            ' throw, which the outer Catch reports.
+            ' throw; the outer Catch closes the file and reports it.
             While Not EOF(myFile)
 
                 'new format
@@ -129,6 +129,7 @@ Partial Public Class Form1
             SetRepoDir(jobFile)
 
         Catch ex As Exception
+            FileClose()
             MsgBox("File error!")
         End Try
 

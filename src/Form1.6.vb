@@ -175,8 +175,8 @@ Partial Public Class Form1
                 ' Polling only starts if the first status is between 0 and 4.
                 If temp <= 4 AndAlso temp >= 0 Then
                     i = 0
-                    ' Polls once a second. Ends on a status above 5 (the error codes), on status
-                    ' 0, or after more than 30 polls, about 31 seconds.
+                    ' Polls once a second. Ends on a status above 5, on status 0, or after more
+                    ' than 30 polls, about 31 seconds.
                     Do
                         Thread.Sleep(1000)
                         tmpStr = ""
@@ -217,6 +217,8 @@ Partial Public Class Form1
                         pBar.PerformStep()
                     Loop Until temp > 5
                 End If
+                ' The error codes (101 to 104) fail the test.
+                If temp > 100 Then GoTo nok1
                 'signal strength
                 tmpStr = Flag_Read(SerialPort1, ComFlag.Text, Timer2, "00", "0520", "5")
                 temp = CByte(hex_to_int(Mid(tmpStr, 2, 2)))
@@ -291,6 +293,9 @@ Partial Public Class Form1
                                 GoTo nok1
                             End If
                             tmpStr = Mid(tmpStr, 2, Len(tmpStr) - 2)
+                            txtDump.Text &= tmpStr & vbCrLf & "GSM test done!" & vbCrLf
+                            TestGSM = tmpStr
+                            GoTo nok2
                         End If
                     End If
                 Else

@@ -9,7 +9,8 @@ Partial Public Class Form1
     ''' </summary>
     Private Function ImportConfigurationToMiSmart(ByVal configList As List(Of String)) As Boolean
         Dim msClient = New SmsServiceReference.SmsServiceClient()
-        Return msClient.ImportSenderConfig(configList)
+        ImportConfigurationToMiSmart = msClient.ImportSenderConfig(configList)
+        msClient.Close()
     End Function
 
     Private Sub WriteSettingFile(ByVal loggerSettings As Dictionary(Of String, String), ByVal channelSettings As Dictionary(Of Integer, Dictionary(Of String, String)))
@@ -135,8 +136,8 @@ Partial Public Class Form1
     Public Function getControl(ByVal controlName As String) As Control
         Dim i As Integer
         For i = 0 To TabPage1.Controls.Count - 1
-            If (Me.Controls(i).Name = controlName) AndAlso TypeOf Me.Controls(i) Is ComboBox Then
-                Return CType(Me.Controls(controlName), ComboBox)
+            If (TabPage1.Controls(i).Name = controlName) AndAlso TypeOf TabPage1.Controls(i) Is ComboBox Then
+                Return CType(TabPage1.Controls(controlName), ComboBox)
             End If
         Next
     End Function

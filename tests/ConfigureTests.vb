@@ -64,6 +64,28 @@ Public Class ConfigureTests
     End Sub
 
     <Fact>
+    Public Sub NetworkErrorStatusFailsTheGsmTest()
+        Using logger As New StandIn(StandIn.LOGGER, StandIn.PORT, "00.05.0F=01,02,03,65"), form = OpenForChannels1And3(), answers As New Answers("Yes", "OK")
+            form.btnInstall.PerformClick()
+            Assert.Equal({RESET_PROMPT, "Error!"}, answers.Seen)
+            Assert.Contains(" ERROR AT" & vbCrLf & " ERROR" & vbCrLf & "Shut down GSM", form.txtDump.Text)
+            Assert.DoesNotContain("dBm", form.txtDump.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SimWithoutItsOwnNumberGetsTheNumberFromTheField()
+        Using logger As New StandIn(StandIn.LOGGER, StandIn.PORT, "00.05.0B="), service As New StandIn(StandIn.SERVICE, FormTests.NewFolder()), form = OpenForChannels1And3(), answers As New Answers("Yes")
+            form.btnInstall.PerformClick()
+            Assert.Equal({RESET_PROMPT}, answers.Seen)
+            Assert.Contains("SIM phone number: writing 0C91839511325476" & vbCrLf & "GSM test done!", form.txtDump.Text)
+            Assert.Contains("Import successfull!", form.txtDump.Text)
+            Dim settings = File.ReadAllLines(Directory.GetFiles(form.txtRepo.Text.TrimEnd("\"c), "*.msf").Single())
+            Assert.Contains("101291=" & form.Code_Hniz("0C91839511325476"), settings)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RefusedImportStillWritesTheSettingFileAndTheLog()
         Dim missing = Path.Combine(FormTests.NewFolder(), "missing")
         Using logger As New StandIn(StandIn.LOGGER, StandIn.PORT), service As New StandIn(StandIn.SERVICE, missing), form = OpenForChannels1And3(), answers As New Answers("Yes")
@@ -136,11 +158,11 @@ Public Class ConfigureTests
             form.txtMeterName2.Text = "E1"
             form.txtSerial2.Text = "M2002"
             form.cmbUnit2.SelectedItem = "100"
-            form.txtIndexHi2.Text = "0123400"
+            form.txtIndexHi2.Text = "0123456"
             form.btnInstall.PerformClick()
 
             Dim settings = File.ReadAllLines(Directory.GetFiles(form.txtRepo.Text.TrimEnd("\"c), "*.msf").Single())
-            ' m3: the index as it is; liters ("100"): a hundredth of it, scalar -100; 0.01: the low digits added, scalar 100.
+            ' m3: the index as it is; liters ("100"): a hundredth of it, its digits dropped, scalar -100; 0.01: the low digits added, scalar 100.
             Dim expected = {"202305=00003039", "203076=0098967F", "203075=0001",
                             "302305=000004D2", "303076=0001869F", "303075=FF9C",
                             "402305=0001E240", "403076=0098967F", "403075=0064"}

@@ -2,6 +2,8 @@
 ' Mono's port list shows it (default /dev/ttyUSB0, or the path given as the first argument) and
 ' answers the Flag protocol that src/Flag.vb speaks: sign-on, speed select, R1 reads, W1 writes,
 ' E2 macros (44 reset, 60 GSM on, 22 GSM off) and the B0 break. Each frame received is printed.
+' Further arguments "channel.AA.BB=value" replace a register's value after a reset; an empty value
+' leaves the register unset, and a read of an unset register is answered with NAK.
 Imports System.Threading
 
 Module Program
@@ -21,10 +23,8 @@ Module Program
         {"01.0C.10", "01"}, {"02.0C.10", "01"}, {"03.0C.10", "01"}, {"04.0C.10", "01"},
         {"00.05.20", "14"},
         {"00.05.0A", "356938035643809"},
-        {"00.05.0B", "0C91839511325476"}}
-
-    ''' <summary>The GSM status on successive reads after GSM on: activated, ready, SIM OK, registered, done.</summary>
-    ReadOnly GsmStatuses As Integer() = {1, 2, 3, 4, 6}
+        {"00.05.0B", "0C91839511325476"},
+        {GSM_STATUS, "01,02,03,04,06"}}
 
     Dim registers As New Dictionary(Of String, String)(Defaults)
     Dim clockOffset As TimeSpan
@@ -34,6 +34,11 @@ Module Program
 
     Sub Main(ByVal args As String())
         Dim link = If(args.Length > 0, args(0), "/dev/ttyUSB0")
+        For Each setting In args.Skip(1).Select(Function(arg) arg.Split("="c))
+            Defaults(setting(0)) = setting(1)
+            If setting(1) = "" Then Defaults.Remove(setting(0))
+        Next
+        registers = New Dictionary(Of String, String)(Defaults)
         line = New Pty()
         line.LinkAs(link)
         Console.WriteLine("Logger stand-in on " & link & " -> " & line.SlavePath)
@@ -86,7 +91,8 @@ Module Program
             Dim value = If(body.Contains("("), body.Substring(body.IndexOf("(") + 1).TrimEnd(")"c), "")
             Select Case command
                 Case "R1"
-                    Reply(Framed(STX & "(" & Read(register) & ")" & ETX))
+                    Dim held = Read(register)
+                    Reply(If(held Is Nothing, NAK, Framed(STX & "(" & held & ")" & ETX)))
                 Case "W1"
                     Write(register, value)
                     Reply(ACK)
@@ -101,16 +107,20 @@ Module Program
         End If
     End Sub
 
+    ''' <summary>The value of a register, or Nothing when it is unset.</summary>
     Function Read(ByVal register As String) As String
         If register = CLOCK Then
             Dim now = Date.Now + clockOffset
             Return String.Concat({now.Year - 2000, now.Month, now.Day, now.Hour, now.Minute, now.Second}.Select(Function(part) part.ToString("X2")))
         ElseIf register = GSM_STATUS Then
+            ' After GSM on, successive reads give the listed statuses: activated, ready, SIM OK,
+            ' registered, done.
             If Not gsmOn Then Return "00"
+            Dim statuses = registers(GSM_STATUS).Split(","c)
             gsmReads += 1
-            Return GsmStatuses(Math.Min(gsmReads, GsmStatuses.Length) - 1).ToString("X2")
+            Return statuses(Math.Min(gsmReads, statuses.Length) - 1)
         End If
-        Return If(registers.ContainsKey(register), registers(register), "")
+        Return If(registers.ContainsKey(register), registers(register), Nothing)
     End Function
 
     Sub Write(ByVal register As String, ByVal value As String)
