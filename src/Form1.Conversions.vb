@@ -198,32 +198,32 @@ Partial Public Class Form1
         Dim phonesig As String
         Dim newlength As Integer
         Dim i As Int32
-        Dim StackName As String = myPhone
+        Dim number As String = myPhone
 
-        If Microsoft.VisualBasic.InStr(StackName, "F") Then
+        If Microsoft.VisualBasic.InStr(number, "F") Then
             MsgBox("Remove character <F> from number")
-        ElseIf StackName.Length > 0 Then
-            If StackName.Contains("+") Then
+        ElseIf number.Length > 0 Then
+            If number.Contains("+") Then
                 phonesig = "91"
-                i = Microsoft.VisualBasic.InStr(StackName, "+")
+                i = Microsoft.VisualBasic.InStr(number, "+")
                 ' Keeps only what follows the first "+"; the length byte counts digits, not the
                 ' plus.
-                StackName = Microsoft.VisualBasic.Right(StackName, StackName.Length - i)
+                number = Microsoft.VisualBasic.Right(number, number.Length - i)
             Else
                 phonesig = "81"
             End If
-            newlength = Microsoft.VisualBasic.Len(StackName)
+            newlength = Microsoft.VisualBasic.Len(number)
             ' The F pads an odd digit count to whole pairs, which is why input already holding an
             ' F is refused: "123" becomes "123F".
-            StackName = StackName & "F"
+            number = number & "F"
             If newlength < 20 Then
                 myResult = int_to_hex(newlength, 2)
                 myResult = myResult & phonesig
                 ' Each pair is written low digit first. "3851F" gives "8315", so "+3851" encodes
                 ' as "04918315", and an odd count leaves the F high in the last pair.
                 For i = 1 To newlength Step 2
-                    myResult = myResult & Mid(StackName, i + 1, 1)
-                    myResult = myResult & Mid(StackName, i, 1)
+                    myResult = myResult & Mid(number, i + 1, 1)
+                    myResult = myResult & Mid(number, i, 1)
                 Next i
             Else
                 MsgBox(myPhone & " too many characters")

@@ -13,9 +13,9 @@ Partial Public Class Form1
         TestGSM = String.Empty
         Dim i As Integer
         Dim tmpStr As String
-        Dim temp As Integer
-        Dim tmp As Integer
-        Dim temp1 As String
+        Dim reading As Integer
+        Dim lastStatus As Integer
+        Dim signalText As String
         Dim phone As String
         Dim intV As Integer
         Dim powerOn As Boolean = False
@@ -169,11 +169,11 @@ Partial Public Class Form1
                 txtDump.Text &= "GSM status..." & vbCrLf
                 tmpStr = ""
                 tmpStr = Flag_Read(SerialPort1, ComFlag.Text, Timer2, "00", "050F", "5")
-                temp = CByte(hex_to_int(Mid(tmpStr, 2, 2)))
+                reading = CByte(hex_to_int(Mid(tmpStr, 2, 2)))
                 ' Starts at 0 so the first non-zero status is printed.
-                tmp = 0
+                lastStatus = 0
                 ' Polling only starts if the first status is between 0 and 4.
-                If temp <= 4 AndAlso temp >= 0 Then
+                If reading <= 4 AndAlso reading >= 0 Then
                     i = 0
                     ' Polls once a second. Ends on a status above 5, on status 0, or after more
                     ' than 30 polls, about 31 seconds.
@@ -181,12 +181,12 @@ Partial Public Class Form1
                         Thread.Sleep(1000)
                         tmpStr = ""
                         tmpStr = Flag_Read(SerialPort1, ComFlag.Text, Timer2, "00", "050F", "5")
-                        temp = CByte(hex_to_int(Mid(tmpStr, 2, 2)))
+                        reading = CByte(hex_to_int(Mid(tmpStr, 2, 2)))
                         i = i + 1
 
                         ' Only status changes are printed, so repeated polls don't flood the log.
-                        If temp <> tmp Then
-                            Select Case temp
+                        If reading <> lastStatus Then
+                            Select Case reading
                                 Case 1
                                     txtDump.Text &= "GSM activated..." & vbCrLf
                                 Case 2
@@ -204,9 +204,9 @@ Partial Public Class Form1
                                 Case 104
                                     txtDump.Text &= " ERROR PMS" & vbCrLf
                             End Select
-                            tmp = temp
+                            lastStatus = reading
                         End If
-                        If temp = 0 Then
+                        If reading = 0 Then
                             txtDump.Text &= "GSM not activated!" & vbCrLf
                             GoTo nok1
                         End If
@@ -215,31 +215,31 @@ Partial Public Class Form1
                             GoTo nok1
                         End If
                         pBar.PerformStep()
-                    Loop Until temp > 5
+                    Loop Until reading > 5
                 End If
                 ' The error codes (101 to 104) fail the test.
-                If temp > 100 Then GoTo nok1
+                If reading > 100 Then GoTo nok1
                 'signal strength
                 tmpStr = Flag_Read(SerialPort1, ComFlag.Text, Timer2, "00", "0520", "5")
-                temp = CByte(hex_to_int(Mid(tmpStr, 2, 2)))
-                If temp = 0 Then
-                    temp1 = "NO SIGNAL"
-                ElseIf temp < 6 Then
-                    temp1 = "TOO LOW"
-                ElseIf temp < 9 Then
-                    temp1 = "LOW"
-                ElseIf temp < 15 Then
-                    temp1 = "GOOD"
-                ElseIf temp < 99 Then
-                    temp1 = "EXCELLENT"
+                reading = CByte(hex_to_int(Mid(tmpStr, 2, 2)))
+                If reading = 0 Then
+                    signalText = "NO SIGNAL"
+                ElseIf reading < 6 Then
+                    signalText = "TOO LOW"
+                ElseIf reading < 9 Then
+                    signalText = "LOW"
+                ElseIf reading < 15 Then
+                    signalText = "GOOD"
+                ElseIf reading < 99 Then
+                    signalText = "EXCELLENT"
                 Else
-                    temp1 = "ERROR"
+                    signalText = "ERROR"
                 End If
                 ' Converts the reading to dBm: 10 gives -(113 - 20) = -93 dBm.
-                temp1 = ((113 - temp * 2) * -1) & " dBm " & temp1
-                txtDump.Text &= temp1 & vbCrLf
+                signalText = ((113 - reading * 2) * -1) & " dBm " & signalText
+                txtDump.Text &= signalText & vbCrLf
                 ' No signal fails the test and shuts down GSM through nok1.
-                If temp = 0 Or temp > 130 Then
+                If reading = 0 Or reading > 130 Then
                     GoTo nok1
                 End If
                 'shut down GSM
@@ -275,7 +275,7 @@ Partial Public Class Form1
                 ' from the field is written when the field isn't empty.
                 If tmpStr = String.Empty Then
                     If mode > 0 Then
-                        tmpStr = "SIM phone number: none" & vbCrLf & "Signal strength: " & temp1 & vbCrLf
+                        tmpStr = "SIM phone number: none" & vbCrLf & "Signal strength: " & signalText & vbCrLf
                         tmpStr = "WARNING: This SIM has no own number! Enter the SIM phone number manually for valid configuration!"
                         MsgBox(tmpStr, MsgBoxStyle.Exclamation)
                     Else
@@ -311,7 +311,7 @@ Partial Public Class Form1
                     TestGSM = tmpStr
                     txtDump.Text &= "GSM test done!" & vbCrLf
                     If mode > 0 Then
-                        tmpStr = "SIM phone number: " & phone & vbCrLf & "Signal strength: " & temp1 & vbCrLf
+                        tmpStr = "SIM phone number: " & phone & vbCrLf & "Signal strength: " & signalText & vbCrLf
                         MsgBox(tmpStr)
                     End If
                     GoTo nok2

@@ -6,7 +6,7 @@ Imports System.Windows
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInstall.Click
+    Private Sub btnInstall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInstall.Click
         '----------------------------------------------------------------
         'Install
         '----------------------------------------------------------------
@@ -358,7 +358,7 @@ Partial Public Class Form1
                 'Measurement configuration
                 '-----------------------------------------------------
                 pBar.PerformStep()
-                Dim componentName As String
+                Dim scalarHex As String
                 Dim meterMode As String
                 For Each channel In channels
                     ' A fresh dictionary is created per channel, so the same keys can be added
@@ -480,19 +480,19 @@ Partial Public Class Form1
                     ' scalars take the Else branch and keep their last four digits. For example,
                     ' -100 gives "FFFFFF9C", which becomes "FF9C". Positive values are zero padded
                     ' instead, so 10 gives "000A" and 1 gives "0001".
-                    componentName = Hex(scalar)
-                    If componentName.Length < 4 Then
+                    scalarHex = Hex(scalar)
+                    If scalarHex.Length < 4 Then
                         data = String.Empty
-                        For d As Integer = componentName.Length To 3
+                        For d As Integer = scalarHex.Length To 3
                             If scalar < 0 Then
-                                componentName = "F" & componentName
+                                scalarHex = "F" & scalarHex
                             Else
-                                componentName = "0" & componentName
+                                scalarHex = "0" & scalarHex
                             End If
                         Next
-                        componentName = data & componentName
+                        scalarHex = data & scalarHex
                     Else
-                        componentName = Strings.Right(componentName, 4)
+                        scalarHex = Strings.Right(scalarHex, 4)
                     End If
 
                     '-----------------------------------------------------
@@ -610,12 +610,12 @@ Partial Public Class Form1
                     '-----------------------------------------------------
                     pBar.PerformStep()
                     txtDump.Text &= "Scalar: "
-                    If Flag.Flag_Write(SerialPort1, ComFlag.Text, Timer2, ("0" & channel.ToString), "0C03", componentName, 5) = False Then GoTo ErrorMessage
+                    If Flag.Flag_Write(SerialPort1, ComFlag.Text, Timer2, ("0" & channel.ToString), "0C03", scalarHex, 5) = False Then GoTo ErrorMessage
                     data = ""
                     data = Flag.Flag_Read(SerialPort1, ComFlag.Text, Timer2, ("0" & channel.ToString), "0C03", 5)
                     If data = String.Empty Then GoTo ErrorMessage
                     data = Mid(data, 2, Len(data) - 2)
-                    If StrComp(data, componentName) <> 0 Then
+                    If StrComp(data, scalarHex) <> 0 Then
                         txtDump.Text &= data & vbNewLine
                         GoTo ErrorMessage
                     End If

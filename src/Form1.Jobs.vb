@@ -12,7 +12,7 @@ Partial Public Class Form1
     ''' order they were written, since values are matched by position, not by name.
     ''' </summary>
     Private Sub btnLoadJob_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoadJob.Click
-        Dim jobFile As String
+        Dim repoDir As String
 
         Try
             OpenFileDialog1.Filter = "Job Files (*.job)|*.job"
@@ -118,15 +118,15 @@ Partial Public Class Form1
 
                 ' This last field is the repository folder saved from txtRepo, so it is passed to
                 ' SetRepoDir rather than read into a control. An empty file skips the loop and
-                ' leaves jobFile as Nothing.
-                Input(myFile, jobFile)
+                ' leaves repoDir as Nothing.
+                Input(myFile, repoDir)
 
 
             End While
 
             FileClose(myFile)
 
-            SetRepoDir(jobFile)
+            SetRepoDir(repoDir)
 
         Catch ex As Exception
             FileClose()
@@ -235,7 +235,7 @@ Partial Public Class Form1
             WriteLine(myFile, cmbSMSinterval3.Text)
             WriteLine(myFile, cmbSMSinterval4.Text)
 
-            ' Must stay the last field, because the loader reads it last into jobFile.
+            ' Must stay the last field, because the loader reads it last into repoDir.
             WriteLine(myFile, txtRepo.Text)
 
 
@@ -245,16 +245,16 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Opens "&lt;myFIle&gt;.log" for writing and returns its file number, for example "site1"
+    ''' Opens "&lt;myFile&gt;.log" for writing and returns its file number, for example "site1"
     ''' becomes "site1.log". It returns 0 when the file cannot be opened, so callers must check for
     ''' 0 before using the result. An existing log of that name is overwritten.
     ''' </summary>
-    Function initLog(ByVal myFIle As String) As Integer
+    Function initLog(ByVal myFile As String) As Integer
         Dim logFile As String
         Dim file As Integer
 
         Try
-            logFile = myFIle & ".log"
+            logFile = myFile & ".log"
             file = FreeFile()
             FileOpen(file, logFile, OpenMode.Output)
             initLog = file
@@ -296,16 +296,16 @@ Partial Public Class Form1
     ''' becomes 13:00.
     ''' </summary>
     Private Sub updateSMSsendtime(ByVal chId As String)
-        Dim capm As ComboBox = DirectCast(FindControl("cmbCaptimeHour" & chId, Me), ComboBox)
-        Dim cham As ComboBox = DirectCast(FindControl("cmbCaptimeMinute" & chId, Me), ComboBox)
+        Dim captimeHour As ComboBox = DirectCast(FindControl("cmbCaptimeHour" & chId, Me), ComboBox)
+        Dim captimeMinute As ComboBox = DirectCast(FindControl("cmbCaptimeMinute" & chId, Me), ComboBox)
 
-        Dim cicm As ComboBox = DirectCast(FindControl("cmbHour" & chId, Me), ComboBox)
-        Dim cism As ComboBox = DirectCast(FindControl("cmbMinute" & chId, Me), ComboBox)
+        Dim sendHour As ComboBox = DirectCast(FindControl("cmbHour" & chId, Me), ComboBox)
+        Dim sendMinute As ComboBox = DirectCast(FindControl("cmbMinute" & chId, Me), ComboBox)
 
         Dim t As TimeSpan
         ' Val gives 0 for empty or non-numeric text, so a blank combo is treated as hour or minute
         ' 0 instead of failing.
-        t = New TimeSpan(CInt(Val(capm.Text)), CInt(Val(cham.Text)), 0)
+        t = New TimeSpan(CInt(Val(captimeHour.Text)), CInt(Val(captimeMinute.Text)), 0)
         With t
             ' At 23:59 the added minute carries into a whole day. Hours and Minutes then read 0
             ' and 0, so the send time wraps to 0:00.
@@ -315,8 +315,8 @@ Partial Public Class Form1
 
         ' The values are not zero-padded, for example 8:05 gives "8" and "6", so the combos must
         ' accept these unpadded forms.
-        cicm.Text = t.Hours.ToString
-        cism.Text = t.Minutes.ToString
+        sendHour.Text = t.Hours.ToString
+        sendMinute.Text = t.Minutes.ToString
     End Sub
 
     ''' <summary>
