@@ -144,15 +144,10 @@ Partial Public Class Form1
     End Function
 
     Public Function Register_Read(ByVal myCh As String, ByVal myReg As String) As String
-        Dim myResult As String = String.Empty
-
-        myResult = Flag.Flag_Read(Me.SerialPort1, Me.ComFlag.Text, Me.Timer2, myCh, myReg, 5)
-        myResult = Extract_Data(myResult)
-        Register_Read = myResult
+        Register_Read = Extract_Data(Flag.Flag_Read(Me.SerialPort1, Me.ComFlag.Text, Me.Timer2, myCh, myReg, 5))
     End Function
     Public Function Register_Write(ByVal myCh As String, ByVal myReg As String, ByVal myData As String) As Boolean
-        Dim WriteOk As Boolean = False
-        WriteOk = Flag.Flag_Write(Me.SerialPort1, Me.ComFlag.Text, Me.Timer2, myCh, myReg, myData, 5)
+        Dim WriteOk As Boolean = Flag.Flag_Write(Me.SerialPort1, Me.ComFlag.Text, Me.Timer2, myCh, myReg, myData, 5)
 
         If Not WriteOk Then
             Return False
@@ -294,13 +289,13 @@ Partial Public Class Form1
         Dim mySecond As String
         Dim FullString As String
         ' The year goes out as years since 2000, in two hex digits.
-        myFullyear = (Date.Now.Year) - 2000
-        myYear = (int_to_hex(Microsoft.VisualBasic.Val(myFullyear.ToString), 2))
-        myMonth = (int_to_hex(Microsoft.VisualBasic.Val(Date.Now.Month.ToString), 2))
-        myDay = (int_to_hex(Microsoft.VisualBasic.Val(Date.Now.Day.ToString), 2))
-        myHour = (int_to_hex(Microsoft.VisualBasic.Val(Date.Now.Hour.ToString), 2))
-        myMinute = (int_to_hex(Microsoft.VisualBasic.Val(Date.Now.Minute.ToString), 2))
-        mySecond = (int_to_hex(Microsoft.VisualBasic.Val(Date.Now.Second.ToString), 2))
+        myFullyear = Date.Now.Year - 2000
+        myYear = int_to_hex(myFullyear, 2)
+        myMonth = int_to_hex(Date.Now.Month, 2)
+        myDay = int_to_hex(Date.Now.Day, 2)
+        myHour = int_to_hex(Date.Now.Hour, 2)
+        myMinute = int_to_hex(Date.Now.Minute, 2)
+        mySecond = int_to_hex(Date.Now.Second, 2)
         ' Twelve hex characters in the order year, month, day, hour, minute, second; 13:45:30
         ' gives "0D2D1E" for the last three fields.
         FullString = myYear + myMonth + myDay + myHour + myMinute + mySecond

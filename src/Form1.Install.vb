@@ -10,12 +10,10 @@ Partial Public Class Form1
         '----------------------------------------------------------------
         'Install
         '----------------------------------------------------------------
-        Dim tz As TimeZoneInfo = TimeZoneInfo.Local
         Dim channels As New ArrayList
         Dim settings As New Dictionary(Of String, String)
         Dim ChannelData As New Dictionary(Of Integer, Dictionary(Of String, String))
         Dim data As String
-        Dim indexdata As String
         Dim scalar As Integer
 
         Try
@@ -433,7 +431,7 @@ Partial Public Class Form1
                             scalar = -Math.Pow(10, factor)
                             ' The rollover width shrinks by the digits that were divided away. For
                             ' example, "123456" with factor 2 gives a datalength of 4.
-                            datalength = IndexHi.Text.Length - CInt(factor)
+                            datalength = IndexHi.Text.Length - factor
                         Else
                             'Unit = dam3 or hl
                             Dim factor As Integer = Unit.SelectedIndex - 2
@@ -443,7 +441,7 @@ Partial Public Class Form1
                             counter = Convert.ToUInt32(Strings.Left(IndexLo.Text, factor), 10)
                             counter += Convert.ToUInt32(IndexHi.Text, 10) * Math.Pow(10, factor)
                             scalar = Math.Pow(10, factor)
-                            datalength = IndexHi.Text.Length + CInt(factor)
+                            datalength = IndexHi.Text.Length + factor
                         End If
                     End If
 

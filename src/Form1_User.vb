@@ -137,7 +137,7 @@ Partial Public Class Form1
         Dim i As Integer
         For i = 0 To TabPage1.Controls.Count - 1
             If (TabPage1.Controls(i).Name = controlName) AndAlso TypeOf TabPage1.Controls(i) Is ComboBox Then
-                Return CType(TabPage1.Controls(controlName), ComboBox)
+                Return TabPage1.Controls(controlName)
             End If
         Next
     End Function
