@@ -58,12 +58,7 @@ Module Flag
     ''' </summary>
     Private Sub ReplaceZerosWithSpace(ByRef s As String)
     'This function replace all of the zeros in a stream with spaces
-    Dim t As String
-    t = ""
-
-    t = s.Replace(Chr(0), Chr(32))
-
-    s = t
+    s = s.Replace(Chr(0), Chr(32))
 
   End Sub
 
@@ -85,8 +80,6 @@ Module Flag
 
     Dim myDestDevice As String
 
-    Dim strDiagOut As String = ""
-
         On Error GoTo errHandler
 
     Flag_Sign = ""
@@ -103,7 +96,7 @@ Module Flag
     myComPort.DtrEnable = True
     myComPort.Open()
 
-    diagOut = diagOut & "--> /?!" & vbCrLf & vbCrLf
+    diagOut = diagOut & glTxPfx & Flag.SIGNON & vbCrLf
     Call ReplaceZerosWithSpace(diagOut)
 
     myComPort.Write(Flag.SIGNON)
@@ -197,7 +190,7 @@ errHandler:
     Public Function Flag_Read(ByRef myComPort As SerialPort, ByVal myPortName As String, ByRef myTimer As Timer, ByVal myCh As String, ByVal myAddr As String, ByVal baudrate As String, ByRef diagOut As String) As String
     'Reads a REAL from the meter (See 4.2.4.1 for preparation)
 
-    Dim myCnt As Integer, myStr As String
+    Dim myStr As String
     Dim myField As String
     Flag_Read = ""
 
@@ -233,12 +226,12 @@ SignOn:
             Do
                 Application.DoEvents()
                 ' The NAK test runs before the loop condition, so a NAK is resent rather than
-                ' returned. With tries > 3, the request is sent at most five times (the first send
-                ' plus four retries).
+                ' returned. With tries > NAK_RETRIES, the request is sent at most five times (the
+                ' first send plus four retries).
                 If Len(Buffer) > 0 And Mid(Buffer, 1, 1) = Flag.NAK Then
                     myTimer.Enabled = False
                     TimerExpired = False
-                    If tries > 3 Then
+                    If tries > NAK_RETRIES Then
                         myComPort.Close()
                         Exit Function
                     Else
@@ -296,7 +289,7 @@ errHandler:
     Public Function Flag_Write(ByRef myComPort As SerialPort, ByVal myPortName As String, ByRef myTimer As Timer, ByVal myCh As String, ByVal myAddr As String, ByVal myData As String, ByVal baudrate As String, ByRef diagOut As String) As Boolean
         'Writes a REAL to the meter (See 4.2.4.2 for preparation)
 
-    Dim myCnt As Integer, myStr As String
+    Dim myStr As String
     Dim myField As String
         Dim tries As Integer = 0
         Flag_Write = False
@@ -322,7 +315,7 @@ SignOn:
             Call ReplaceZerosWithSpace(diagOut)
 
             myTimer.Enabled = False
-            myTimer.Interval = 10000
+            myTimer.Interval = TIMERVAL
             TimerExpired = False
             Buffer = ""
 
@@ -332,7 +325,7 @@ SignOn:
                 If Len(Buffer) > 0 And Mid(Buffer, 1, 1) = Flag.NAK Then
                     myTimer.Enabled = False
                     TimerExpired = False
-                    If tries > 3 Then
+                    If tries > NAK_RETRIES Then
                         myComPort.Close()
                         Exit Function
 
@@ -346,7 +339,7 @@ SignOn:
                     'try to wait if timeout occurs
                     If MsgBox("Timeout! Continue waiting?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                         myTimer.Enabled = False
-                        myTimer.Interval = 10000
+                        myTimer.Interval = TIMERVAL
                         TimerExpired = False
                         myTimer.Enabled = True
                     Else
@@ -417,7 +410,7 @@ errHandler:
     Call ReplaceZerosWithSpace(diagOut)
 
     myTimer.Enabled = False
-    myTimer.Interval = 10000
+    myTimer.Interval = TIMERVAL
     TimerExpired = False
     Buffer = ""
     Do
@@ -525,7 +518,6 @@ errHandler:
 
         Try
             Dim myCnt As Integer, myStr As String
-            Dim myClipboard As String = ""
             If myComPort.IsOpen Then myComPort.Close()
             myComPort.PortName = myPortName
             myComPort.BaudRate = ConvertToBaud(baudrate)
@@ -557,7 +549,7 @@ errHandler:
                               myMacro = "S" Then
                 myTimer.Interval = 30000
             ElseIf Microsoft.VisualBasic.Left(myMacro, 2) = "42" Then
-                myTimer.Interval = 10000
+                myTimer.Interval = TIMERVAL
             Else
                 myTimer.Interval = 3000
             End If
@@ -605,8 +597,7 @@ errHandler:
                         ' The dump is pasted into Notepad through the clipboard. "ACK" is returned
                         ' whether or not that succeeds.
                         PID = Shell("C:\WINDOWS\NOTEPAD.EXE", AppWinStyle.NormalFocus)
-                        myClipboard = Buffer
-                        Clipboard.SetDataObject(myClipboard)
+                        Clipboard.SetDataObject(Buffer)
                         AppActivate(PID)
                         SendKeys.Send("^v")
                     Catch
